@@ -10,7 +10,7 @@ Module StartUp
     Public Sub Main(ByVal sArgs() As String)
 
         ' remember all paths and stuff
-        AppDir = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase)
+        AppDir = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
 
         ' Randomize seeds only the VB Rnd function, not the System.Random instances.
         Randomize()
