@@ -130,11 +130,8 @@ Module QuestionFunctions
     ''' </remarks>
     Public Sub QuestionToGUI(ByVal QuestionID As Integer)
 
-        ' An ID of 0 in the cache means the row is not loaded yet. LoadAQuestion fills it in and
-        ' also sets the picture box.
-        If AllQuestions(QuestionID).ID = 0 Then
-            LoadAQuestion(QuestionID)
-        End If
+        ' LoadAQuestion fills the cache from the current catalogue and also sets the picture box.
+        LoadAQuestion(QuestionID)
 
         ' reorder answers first
         ReOrganizeAnswers()
@@ -579,11 +576,12 @@ Module QuestionFunctions
 
                 fsPicFile.Close()
 
-                frmFahrschule.pcbPic.Image = New Bitmap(AppDir & "\TempPic.jpg")
+                ' Shown as a 32 bpp copy: libgdiplus draws no 24 bpp JPEG on an X window.
+                frmFahrschule.pcbPic.Image = New Bitmap(New Bitmap(System.IO.Path.Combine(AppDir, "TempPic.jpg")))
             Else
                 AllQuestions(iQuestionID).PictureExists = False
 
-                frmFahrschule.pcbPic.Image = New Bitmap(AppDir & "\dummy.jpg")
+                frmFahrschule.pcbPic.Image = New Bitmap(System.IO.Path.Combine(AppDir, "dummy.jpg"))
 
             End If
 

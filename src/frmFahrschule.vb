@@ -65,7 +65,8 @@ Public Class frmFahrschule
     End Sub
 
     ''' <summary>
-    ''' Ticking works only while the question is unchecked. Focus then goes to the picture, so the
+    ''' Ticking works only while the question is unchecked. Focus then goes to the picture once the
+    ''' tap has been handled (Mono's mouse-down would select the box again and untick it), so the
     ''' answer box never keeps focus and the next tap raises GotFocus again to untick it.
     ''' </summary>
     Private Sub txtAnswer1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAnswer1.GotFocus
@@ -73,7 +74,7 @@ Public Class frmFahrschule
             TicketAnswers(1) = Not (TicketAnswers(1))
             ColorAnswerLabels()
         End If
-        pcbPic.Focus()
+        BeginInvoke(New MethodInvoker(AddressOf pcbPic.Focus))
     End Sub
 
     Private Sub txtAnswer2_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAnswer2.GotFocus
@@ -81,7 +82,7 @@ Public Class frmFahrschule
             TicketAnswers(2) = Not (TicketAnswers(2))
             ColorAnswerLabels()
         End If
-        pcbPic.Focus()
+        BeginInvoke(New MethodInvoker(AddressOf pcbPic.Focus))
     End Sub
 
     Private Sub txtAnswer3_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAnswer3.GotFocus
@@ -89,7 +90,7 @@ Public Class frmFahrschule
             TicketAnswers(3) = Not (TicketAnswers(3))
             ColorAnswerLabels()
         End If
-        pcbPic.Focus()
+        BeginInvoke(New MethodInvoker(AddressOf pcbPic.Focus))
     End Sub
 
     Private Sub MenuExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuExit.Click
