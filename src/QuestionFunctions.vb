@@ -732,6 +732,9 @@ Module QuestionFunctions
 
         ' ok check if mistakes on a certain answer optimate!
         If QuestionPackWrongQuestions > 0 Then
+            ' Not passed unless the rule for this count of wrong questions allows the points; a
+            ' rule for another count is passed over.
+            Passed = False
             For i = 0 To LastRule
                 ' Rules have the form "wrong-maxpoints". For example, "2-6" passes with 2 wrong
                 ' questions and at most 6 mistake points. Both parts are compared to numbers by
@@ -742,15 +745,12 @@ Module QuestionFunctions
                     ' check if mistake points better than example 2-6 => 2Q's + max 6 points
                     If QuestionPackMistakePoints <= TempString(1) Then
                         ' if yeah passed ok
+                        Passed = True
                         Exit For
                     Else
                         Passed = False
                         Exit For
                     End If
-                Else
-                    ' if not correct numbers sorry then not passed
-                    Passed = False
-                    Exit For
                 End If
             Next i
         End If

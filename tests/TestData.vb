@@ -57,4 +57,13 @@ Friend Module TestData
         Application.DoEvents()
     End Sub
 
+    Public Function IsRightAnswer(ByVal answer As Integer) As Boolean
+        Return ((CurrentQuestion.AnswerByte >> (answer - 1)) And 1) = 1
+    End Function
+
+    Public Sub TapAWrongAnswer()
+        Dim f As frmFahrschule = Forms.frmFahrschule
+        Tap(If(IsRightAnswer(1), If(IsRightAnswer(2), f.txtAnswer3, f.txtAnswer2), f.txtAnswer1))
+    End Sub
+
 End Module

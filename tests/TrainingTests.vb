@@ -2,10 +2,6 @@ Imports Xunit
 
 Public Class TrainingTests
 
-    Private Shared Function IsRight(ByVal answer As Integer) As Boolean
-        Return ((CurrentQuestion.AnswerByte >> (answer - 1)) And 1) = 1
-    End Function
-
     Private Shared Function Stats(ByVal questionID As Integer) As Object
         Return Query("SELECT StatsRight || '|' || StatsWrong || '|' || StatsGesamt || '|' || StatsRatio FROM Stats WHERE QuestionID = @p0", questionID)
     End Function
@@ -23,7 +19,7 @@ Public Class TrainingTests
         ' Right: tap the right answers, OK.
         Dim first As Integer = CurrentQuestion.ID
         For i As Integer = 1 To 3
-            If IsRight(i) Then Tap(boxes(i - 1))
+            If IsRightAnswer(i) Then Tap(boxes(i - 1))
         Next
         f.MenuOK.PerformClick()
         Assert.Equal("RICHTIG!", f.lblCheck.Text)
@@ -37,11 +33,11 @@ Public Class TrainingTests
         ' Wrong: tap a wrong answer, OK; the right answers are shown and the points counted.
         Dim second As Integer = CurrentQuestion.ID
         Dim pointsBefore As Integer = GlobalStatistik.FehlerPunkte
-        Tap(boxes(If(IsRight(1), If(IsRight(2), 2, 1), 0)))
+        TapAWrongAnswer()
         f.MenuOK.PerformClick()
         Assert.Equal("FALSCH!", f.lblCheck.Text)
         For i As Integer = 1 To 3
-            Assert.Equal(If(IsRight(i), Color.Gray, Color.White), boxes(i - 1).BackColor)
+            Assert.Equal(If(IsRightAnswer(i), Color.Gray, Color.White), boxes(i - 1).BackColor)
         Next
         Assert.Equal(pointsBefore + CurrentQuestion.MistakePoints, GlobalStatistik.FehlerPunkte)
         Assert.Equal(If(second = first, "1|1|2|50", "0|1|1|0"), Stats(second))
