@@ -123,6 +123,7 @@ Module Config_Functions
                                                "Information: " + CurrentDatabase.QuestionsInformation + _
                                                vbCrLf + vbCrLf + "Creator: " + CurrentDatabase.CreatorName + _
                                                vbCrLf + CurrentDatabase.CreatorAbout
+        frmConfig.chkUserShowStartup.Checked = Config.UsersScreenStartUp
 
         SQL = "SELECT * FROM QuestionMixture ORDER BY QuestionNumber ASC"
         CMD = New SqlCeCommand(SQL, DB)

@@ -34,9 +34,8 @@ Public Class frmConfig
             Dim QADataReader As System.Data.SqlServerCe.SqlCeDataReader
             Dim QACommand As System.Data.SqlServerCe.SqlCeCommand
 
-            ' The database path is AppDir\Catalogs\ followed by the stored
-            ' Config.QuestionFileName.
-            QACnnstr = AppDir & "\Catalogs\" & Config.QuestionFileName
+            ' The database path is AppDir\Catalogs\ followed by the catalogue just picked.
+            QACnnstr = AppDir & "\Catalogs\" & cmbUserDatabase.Text
             QACnn = New System.Data.SqlServerCe.SqlCeConnection("Data Source=" & QACnnstr & ";")
 
             QACnn.Open()
@@ -75,8 +74,9 @@ Public Class frmConfig
                 ElseIf SearchObject = "QuestionsInformation" Then
                     TempDatabase.QuestionsInformation = QADataReader.Item("Option")
                 End If
-                ' Every row read advances the splash progress bar by one, so its Maximum must
-                ' allow for the number of rows.
+                ' Every row read advances the splash progress bar by one; Maximum is raised first
+                ' so that Value never exceeds it.
+                frmSplash.pgbPart.Maximum += 1
                 frmSplash.pgbPart.Value = frmSplash.pgbPart.Value + 1
 
             End While

@@ -125,6 +125,7 @@ Public Class frmUsers
         Config.CurrentUser = lstUsers.SelectedItem
         SaveTXTConfig()
         Me.Visible = False
+        SetStartUp(False)
     End Sub
 
     Private Sub MenuItemEditUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemEditUser.Click

@@ -1,0 +1,55 @@
+Imports System.IO
+Imports Xunit
+
+Public Class LearnerAndConfigTests
+
+    <Fact>
+    Public Sub OkMakesTheSelectedLearnerTheCurrentOne()
+        UseFreshData()
+        SetStartUp()
+        Forms.frmMain.btnUser.PerformClick()
+        Forms.frmUsers.lstUsers.SelectedItem = "Erika"
+        Forms.frmUsers.MenuItemOK.PerformClick()
+
+        Assert.Equal("User - Erika", Forms.frmMain.btnUser.Text)
+        Assert.Equal("A", Config.UserClass)
+        Assert.Equal("Basic.sdf", Config.QuestionFileName)
+        Assert.Equal("Erika", File.ReadAllLines(Path.Combine(AppDir, "config.cfg"))(0))
+        Assert.Equal(7L, Query("SELECT COUNT(*) FROM Stats WHERE UserID = @p0", Config.CurrentUserID))
+    End Sub
+
+    <Fact>
+    Public Sub ConfigSaveStoresTheClassAndStartSettingAndShowsThemAgain()
+        UseFreshData()
+        SetStartUp()
+        Forms.frmMain.Show()
+        Forms.frmMain.btnConfig.PerformClick()
+        Forms.frmConfig.cmbUserClass.Text = "A"
+        Forms.frmConfig.chkUserShowStartup.Checked = True
+        Forms.frmConfig.mnuItemSave.PerformClick()
+
+        Assert.Equal("A", Query("SELECT UserClass FROM Users WHERE Username = @p0", "Max"))
+        Assert.Equal({"Max", "showUsers"}, File.ReadAllLines(Path.Combine(AppDir, "config.cfg")))
+
+        ' As after a new start: the Config form is made afresh and opened again.
+        Forms.frmConfig = Nothing
+        SetStartUp()
+        Forms.frmMain.btnConfig.PerformClick()
+        Assert.Equal("A", Forms.frmConfig.cmbUserClass.Text)
+        Assert.True(Forms.frmConfig.chkUserShowStartup.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub PickingTheOtherCatalogueShowsItsInformationAndClasses()
+        UseFreshData()
+        SetStartUp()
+        Forms.frmMain.Show()
+        Forms.frmMain.btnConfig.PerformClick()
+        Forms.frmConfig.cmbUserDatabase.SelectedItem = "Extended.sdf"
+
+        Assert.StartsWith("Extended catalogue", Forms.frmConfig.txtUserDatabaseInfo.Text)
+        Assert.Equal(New Object() {"C", "CE"}, Forms.frmConfig.cmbUserClass.Items.Cast(Of Object)().ToArray())
+        Assert.Equal("C", Forms.frmConfig.cmbUserClass.Text)
+    End Sub
+
+End Class
