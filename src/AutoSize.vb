@@ -1,5 +1,5 @@
 ''' <summary>
-''' Fits a label to its text, as the label itself cannot here.
+''' Fits a label to its text, as a Compact Framework label cannot size itself.
 ''' </summary>
 Module AutoSize
 
