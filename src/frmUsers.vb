@@ -115,6 +115,9 @@ Public Class frmUsers
                 Cmd.Dispose()
                 conStats.Close()
                 LoadUserNames()
+                Config.CurrentUser = lstUsers.SelectedItem
+                SaveTXTConfig()
+                SetStartUp(False)
             End If
         Else
             MsgBox("You cannot delete the last user! Just add a new one then try to delete it again!", , "Error")
@@ -200,7 +203,9 @@ Public Class frmUsers
         InsertCmd.ExecuteNonQuery()
         conStats.Close()
         Config.CurrentUser = NewUsername
+        SaveTXTConfig()
         LoadUserNames()
+        SetStartUp(False)
     End Sub
 
 End Class

@@ -19,6 +19,33 @@ Public Class LearnerAndConfigTests
     End Sub
 
     <Fact>
+    Public Sub DeletingTheCurrentLearnerMakesTheSelectedOneCurrentForTheNextStart()
+        UseFreshData()
+        SetStartUp()
+        Forms.frmMain.btnUser.PerformClick()
+        AddHandler Application.Idle, AddressOf AnswerYes
+        Forms.frmUsers.mnuItemDeleteUser.PerformClick()
+        RemoveHandler Application.Idle, AddressOf AnswerYes
+
+        Assert.Equal(0L, Query("SELECT COUNT(*) FROM Users WHERE Username = @p0", "Max"))
+        Assert.Equal("Erika", File.ReadAllLines(Path.Combine(AppDir, "config.cfg"))(0))
+        SetStartUp()
+        Assert.Equal("User - Erika", Forms.frmMain.btnUser.Text)
+        Assert.Equal("A", Config.UserClass)
+    End Sub
+
+    ''' <summary>
+    ''' Answers an open Yes/No box with Yes as soon as the program waits on it.
+    ''' </summary>
+    Private Sub AnswerYes(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms
+            For Each c As Control In f.Controls
+                If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = "Yes" Then CType(c, Button).PerformClick() : Exit Sub
+            Next
+        Next
+    End Sub
+
+    <Fact>
     Public Sub ConfigSaveStoresTheClassAndStartSettingAndShowsThemAgain()
         UseFreshData()
         SetStartUp()
