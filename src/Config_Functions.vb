@@ -61,11 +61,11 @@ Module Config_Functions
         Dim source As String = AppDir & "\Catalogs\" & Config.QuestionFileName
         DB = New SqlCeConnection("Data Source=" & source & ";")
         ' Descending order makes the scalar the highest ID. An empty Questions table makes
-        ' ExecuteScalar return Nothing, and the ToString call then throws.
+        ' ExecuteScalar return Nothing, which CInt turns into 0.
         SQL = "SELECT ID FROM Questions ORDER BY ID DESC"
         CMD = New SqlCeCommand(SQL, DB)
         DB.Open()
-        Config.MaxDataSet = CInt(CMD.ExecuteScalar().ToString())
+        Config.MaxDataSet = CInt(CMD.ExecuteScalar())
         DB.Close()
     End Sub
 
@@ -118,6 +118,7 @@ Module Config_Functions
             End If
             frmSplash.pgbPart.Value += 1
         End While
+        SqlReader.Dispose()
 
         frmConfig.txtUserDatabaseInfo.Text = "" + CurrentDatabase.QuestionsName + vbCrLf + _
                                                "Information: " + CurrentDatabase.QuestionsInformation + _
@@ -135,6 +136,7 @@ Module Config_Functions
             QuestionPack(CType(SqlReader("QuestionNumber"), Integer)).Picture = SqlReader("Picture").ToString()
             frmSplash.pgbPart.Value += 1
         End While
+        SqlReader.Dispose()
         CMD.Dispose()
         DB.Close()
         ' Forces the bar full even when the row counts changed between counting and reading.
@@ -184,7 +186,7 @@ Module Config_Functions
             StatsDB.Open()
             SQL = "SELECT ID FROM Questions ORDER BY ID DESC"
             CMD = New SqlCeCommand(SQL, StatsDB)
-            Config.MaxDataSet = CType(CMD.ExecuteScalar().ToString(), Integer)
+            Config.MaxDataSet = CType(CMD.ExecuteScalar(), Integer)
             StatsDB.Close()
             frmSplash.lblSplash.Text = "Create Empty Statistics (" & Config.CurrentUser & ";" & Config.QuestionFileName & ")"
             frmSplash.pgbPart.Maximum = Config.MaxDataSet + 1

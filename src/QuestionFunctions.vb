@@ -296,13 +296,15 @@ Module QuestionFunctions
         SqlCecn.Open()
 
 
-        ' This reads the stats row for this question within the current catalog file only.
+        ' This reads the current learner's stats row for this question within the current catalog
+        ' file only.
         cmd = "SELECT StatsRight, StatsGesamt FROM Stats WHERE " & _
               "QuestionID = '" & CurrentQuestion.ID & "' " & _
-              "AND QuestionFile = @QuestionFile"
+              "AND QuestionFile = @QuestionFile AND UserID = @UserID"
 
         SqlCeCmd = New SqlCeCommand(cmd, SqlCecn)
         SqlCeCmd.Parameters.AddWithValue("@QuestionFile", Config.QuestionFileName)
+        SqlCeCmd.Parameters.AddWithValue("@UserID", Config.CurrentUserID)
         RecSet = SqlCeCmd.ExecuteReader
 
         RecSet.Read()
@@ -359,7 +361,7 @@ Module QuestionFunctions
         ' Int truncates, so the ratio is a whole percentage rounded down.
         ratio = CInt(Int(stats_richtig / stats_gesamt * 100))
 
-        date_today = DateTime.Now.Year & DateTime.Now.Month & DateTime.Now.Date.Day
+        date_today = DateTime.Now.ToString("yyyyMMdd")
 
         cmd = "UPDATE Stats SET StatsRight = '" & stats_richtig & _
                                 "', StatsWrong = '" & stats_falsch & _
@@ -367,10 +369,11 @@ Module QuestionFunctions
                                 "', StatsRatio = '" & ratio & _
                                 "', CurrentDate = '" & date_today & "'" & _
                                 " WHERE QuestionID = '" & CurrentQuestion.ID & "'" & _
-                                " AND QuestionFile = @QuestionFile"
+                                " AND QuestionFile = @QuestionFile AND UserID = @UserID"
 
         SqlCeCmd = New SqlCeCommand(cmd, SqlCecn)
         SqlCeCmd.Parameters.AddWithValue("@QuestionFile", Config.QuestionFileName)
+        SqlCeCmd.Parameters.AddWithValue("@UserID", Config.CurrentUserID)
         SqlCeCmd.ExecuteNonQuery()
 
         SqlCecn.Close()
@@ -557,6 +560,9 @@ Module QuestionFunctions
             AllQuestions(iQuestionID).AnswerByte = _
                 CByte(ReaderCe("AnswerByte"))
 
+            ' The picture shown so far is released before another takes its place.
+            If frmFahrschule.pcbPic.Image IsNot Nothing Then frmFahrschule.pcbPic.Image.Dispose()
+
             ' the small weird image problem ;*
             If Len(ReaderCe("Picture").ToString) <> 0 Then
 
@@ -566,7 +572,7 @@ Module QuestionFunctions
                 PicByteList = DirectCast(ReaderCe("Picture"), Byte())
 
                 Dim fsPicFile As New System.IO.FileStream(AppDir & "\TempPic.jpg", _
-                    System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.Write)
+                    System.IO.FileMode.Create, System.IO.FileAccess.Write)
 
                 Dim bmPicBinary As New System.IO.BinaryWriter(fsPicFile)
 
@@ -576,8 +582,11 @@ Module QuestionFunctions
 
                 fsPicFile.Close()
 
-                ' Shown as a 32 bpp copy: libgdiplus draws no 24 bpp JPEG on an X window.
-                frmFahrschule.pcbPic.Image = New Bitmap(New Bitmap(System.IO.Path.Combine(AppDir, "TempPic.jpg")))
+                ' Shown as a 32 bpp copy: libgdiplus draws no 24 bpp JPEG on an X window. The bitmap
+                ' read from the file is disposed at once, so it holds TempPic.jpg no longer.
+                Dim bmTempPic As New Bitmap(System.IO.Path.Combine(AppDir, "TempPic.jpg"))
+                frmFahrschule.pcbPic.Image = New Bitmap(bmTempPic)
+                bmTempPic.Dispose()
             Else
                 AllQuestions(iQuestionID).PictureExists = False
 

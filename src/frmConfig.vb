@@ -59,9 +59,9 @@ Public Class frmConfig
                     For Each QAString In ClassList
                         cmbUserClass.Items.Add(QAString)
                     Next
-                    Me.Text = Config.UserClass
-                    ' After Clear nothing is selected, and VB treats Nothing = "" as True, so the
-                    ' first class is chosen.
+                    cmbUserClass.Text = Config.UserClass
+                    ' When the saved class is not in the list nothing is selected, and VB treats
+                    ' Nothing = "" as True, so the first class is chosen.
                     If cmbUserClass.SelectedItem = "" Then
                         cmbUserClass.SelectedIndex = 0
                     End If

@@ -127,6 +127,7 @@ Public Class frmUsers
     Private Sub MenuItemOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemOK.Click
         Config.CurrentUser = lstUsers.SelectedItem
         SaveTXTConfig()
+        frmMain.Show()
         Me.Visible = False
         SetStartUp(False)
     End Sub
@@ -202,7 +203,8 @@ Public Class frmUsers
         InsertCmd.Parameters.AddWithValue("@OldUsername", OldUsername)
         InsertCmd.ExecuteNonQuery()
         conStats.Close()
-        Config.CurrentUser = NewUsername
+        ' Only a rename of the current learner changes who is current.
+        If Config.CurrentUser = OldUsername Then Config.CurrentUser = NewUsername
         SaveTXTConfig()
         LoadUserNames()
         SetStartUp(False)

@@ -34,6 +34,47 @@ Public Class LearnerAndConfigTests
         Assert.Equal("A", Config.UserClass)
     End Sub
 
+    <Fact>
+    Public Sub RenamingALearnerKeepsTheCurrentOneAndTheNextStartFindsTheNewName()
+        UseFreshData()
+        SetStartUp()
+        Forms.frmMain.btnUser.PerformClick()
+        AddHandler Application.Idle, AddressOf TypeTheName
+        ' Another learner renamed: Max stays current.
+        TypedName = "Erika2"
+        Forms.frmUsers.lstUsers.SelectedItem = "Erika"
+        Forms.frmUsers.MenuItemEditUser.PerformClick()
+        Assert.Equal("Max", File.ReadAllLines(Path.Combine(AppDir, "config.cfg"))(0))
+        Assert.Equal("User - Max", Forms.frmMain.btnUser.Text)
+        ' The current learner renamed.
+        TypedName = "Maxine"
+        Forms.frmUsers.lstUsers.SelectedItem = "Max"
+        Forms.frmUsers.MenuItemEditUser.PerformClick()
+        RemoveHandler Application.Idle, AddressOf TypeTheName
+
+        Assert.Equal(New Object() {"Maxine", "Erika2"}, Forms.frmUsers.lstUsers.Items.Cast(Of Object)().ToArray())
+        SetStartUp()
+        Assert.Equal("User - Maxine", Forms.frmMain.btnUser.Text)
+        Assert.Equal("B", Config.UserClass)
+    End Sub
+
+    Private TypedName As String
+
+    ''' <summary>
+    ''' Types TypedName into the open Edit User box and presses OK.
+    ''' </summary>
+    Private Sub TypeTheName(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms
+            If f.Text = "Edit User" Then
+                For Each c As Control In f.Controls
+                    If TypeOf c Is TextBox Then c.Text = TypedName
+                Next
+                f.AcceptButton.PerformClick()
+                Exit Sub
+            End If
+        Next
+    End Sub
+
     ''' <summary>
     ''' Answers an open Yes/No box with Yes as soon as the program waits on it.
     ''' </summary>

@@ -1,3 +1,4 @@
+Imports System.Data.SqlServerCe
 Imports Xunit
 
 Public Class StartUpTests
@@ -20,6 +21,20 @@ Public Class StartUpTests
         ' A second start finds the learner's rows and adds none.
         SetStartUp()
         Assert.Equal(7L, Query("SELECT COUNT(*) FROM Stats"))
+    End Sub
+
+    <Fact>
+    Public Sub StartWithACatalogueWithoutQuestionsCreatesNoStatistics()
+        UseFreshData()
+        Dim cn As New SqlCeConnection("Data Source=" & AppDir & "\Catalogs\Basic.sdf;")
+        cn.Open()
+        Call New SqlCeCommand("DELETE FROM Questions", cn).ExecuteNonQuery()
+        cn.Close()
+        SetStartUp()
+
+        Assert.Equal(0, Config.MaxDataSet)
+        Assert.Equal(0L, Query("SELECT COUNT(*) FROM Stats"))
+        Assert.Equal("User - Max", Forms.frmMain.btnUser.Text)
     End Sub
 
 End Class

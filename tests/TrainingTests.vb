@@ -74,6 +74,23 @@ Public Class TrainingTests
     End Sub
 
     <Fact>
+    Public Sub AnAnswerCountsOnlyInTheCurrentLearnersStatistics()
+        UseFreshData()
+        ' Erika's rows are made first, then Max's; Max is current.
+        For Each learner As String In New String() {"Erika", "Max"}
+            Config.CurrentUser = learner
+            SaveTXTConfig()
+            SetStartUp()
+        Next
+        QuestionToGUI(1)
+        TicketAnswers(1) = True
+        CheckAnswers()
+
+        Assert.Equal("1|0|1|100", Query("SELECT StatsRight || '|' || StatsWrong || '|' || StatsGesamt || '|' || StatsRatio FROM Stats WHERE QuestionID = 1 AND UserID = 1"))
+        Assert.Equal(0L, Query("SELECT SUM(StatsGesamt) FROM Stats WHERE UserID = 2"))
+    End Sub
+
+    <Fact>
     Public Sub EachQuestionShowsItsOwnRowAndPictureFromTheCurrentCatalogue()
         UseFreshData()
         SetStartUp()
