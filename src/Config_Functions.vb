@@ -162,9 +162,9 @@ Module Config_Functions
         While sqlReader.Read()
             ' Only the first matching user row is used. If no row matches, CurrentUserID,
             ' UserClass and QuestionFileName keep their previous values.
-            Config.CurrentUserID = CType(sqlReader("ID").ToString(), Integer)
-            Config.UserClass = CType(sqlReader("UserClass").ToString(), String)
-            Config.QuestionFileName = CType(sqlReader("CurrentQuestionFile").ToString(), String)
+            Config.CurrentUserID = CInt(sqlReader("ID"))
+            Config.UserClass = sqlReader("UserClass").ToString()
+            Config.QuestionFileName = sqlReader("CurrentQuestionFile").ToString()
             Exit While
         End While
         ' Must run after QuestionFileName is read above, because it builds the catalogue path from

@@ -437,31 +437,31 @@ Module QuestionFunctions
                 CStr(ReaderCe("QuestionID"))
 
             AllQuestions(iQuestionID).QuestionType = _
-                CStr(ReaderCe("QuestionType").ToString)
+                ReaderCe("QuestionType").ToString
 
             AllQuestions(iQuestionID).Annex = _
-                CStr(ReaderCe("Annex").ToString)
+                ReaderCe("Annex").ToString
 
             AllQuestions(iQuestionID).Category = _
-                CStr(ReaderCe("Category").ToString)
+                ReaderCe("Category").ToString
 
             AllQuestions(iQuestionID).Topic = _
-                CStr(ReaderCe("Topic").ToString)
+                ReaderCe("Topic").ToString
 
             AllQuestions(iQuestionID).Classes = _
-                CStr(ReaderCe("Classes").ToString)
+                ReaderCe("Classes").ToString
 
             AllQuestions(iQuestionID).Question = _
-                CStr(ReaderCe("Question").ToString)
+                ReaderCe("Question").ToString
 
             AllQuestions(iQuestionID).Answer1 = _
-                CStr(ReaderCe("Answer1").ToString)
+                ReaderCe("Answer1").ToString
 
             AllQuestions(iQuestionID).Answer2 = _
-                CStr(ReaderCe("Answer2").ToString)
+                ReaderCe("Answer2").ToString
 
             AllQuestions(iQuestionID).Answer3 = _
-                CStr(ReaderCe("Answer3").ToString)
+                ReaderCe("Answer3").ToString
 
             AllQuestions(iQuestionID).MistakePoints = _
                 CInt(ReaderCe("MistakePoints"))
@@ -528,31 +528,31 @@ Module QuestionFunctions
                 CStr(ReaderCe("QuestionID"))
 
             AllQuestions(iQuestionID).QuestionType = _
-                CStr(ReaderCe("QuestionType").ToString)
+                ReaderCe("QuestionType").ToString
 
             AllQuestions(iQuestionID).Annex = _
-                CStr(ReaderCe("Annex").ToString)
+                ReaderCe("Annex").ToString
 
             AllQuestions(iQuestionID).Category = _
-                CStr(ReaderCe("Category").ToString)
+                ReaderCe("Category").ToString
 
             AllQuestions(iQuestionID).Topic = _
-                CStr(ReaderCe("Topic").ToString)
+                ReaderCe("Topic").ToString
 
             AllQuestions(iQuestionID).Classes = _
-                CStr(ReaderCe("Classes").ToString)
+                ReaderCe("Classes").ToString
 
             AllQuestions(iQuestionID).Question = _
-                CStr(ReaderCe("Question").ToString)
+                ReaderCe("Question").ToString
 
             AllQuestions(iQuestionID).Answer1 = _
-                CStr(ReaderCe("Answer1").ToString)
+                ReaderCe("Answer1").ToString
 
             AllQuestions(iQuestionID).Answer2 = _
-                CStr(ReaderCe("Answer2").ToString)
+                ReaderCe("Answer2").ToString
 
             AllQuestions(iQuestionID).Answer3 = _
-                CStr(ReaderCe("Answer3").ToString)
+                ReaderCe("Answer3").ToString
 
             AllQuestions(iQuestionID).MistakePoints = _
                 CInt(ReaderCe("MistakePoints"))
@@ -736,7 +736,7 @@ Module QuestionFunctions
 
         Dim Passed As Boolean
 
-        LastRule = CInt(QuestionPackPassedRules.Length - 1)
+        LastRule = QuestionPackPassedRules.Length - 1
         Passed = True
 
         ' ok check if mistakes on a certain answer optimate!

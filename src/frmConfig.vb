@@ -10,7 +10,7 @@ Public Class frmConfig
         Me.Visible = False
         ' The stored catalogue file name is compared with the combo box text, and only a change
         ' leads to the restart message.
-        If CType(Config.QuestionFileName, String) <> cmbUserDatabase.Text Then
+        If Config.QuestionFileName <> cmbUserDatabase.Text Then
             MsgBox("Belbeno's DLT is restarted now!", , "Restart!")
             'Save Config
             ConfigToConfigVar()

@@ -97,7 +97,7 @@ Public Class frmUsers
                 Dim Cmd As SqlCeCommand
                 Command = "SELECT * FROM Users WHERE Username = @Username"
                 Cmd = New SqlCeCommand(Command, conStats)
-                Cmd.Parameters.AddWithValue("@Username", lstUsers.Text.ToString)
+                Cmd.Parameters.AddWithValue("@Username", lstUsers.Text)
                 ResultCommand = "DELETE FROM Stats WHERE UserID = @UserID"
                 ' ExecuteScalar yields the first column of the first matching row; the Stats
                 ' delete relies on that column being the user's ID.
