@@ -78,11 +78,8 @@ Module QuestionFunctions
         ' temp vars and countings
         Dim myQuestionID As Integer
 
-        Dim sShufflePart As String
-
         ' create db connection
         QuestionDB = AppDir & "\Catalogs\" & Config.QuestionFileName
-        sShufflePart = ""
         SqlCecn = New SqlCeConnection("Data Source=" & QuestionDB)
 
         ' open db connection
@@ -269,8 +266,7 @@ Module QuestionFunctions
 
         'Check ende :: bool(0) = true = ALLE richtig
 
-        Const FontSize = 9
-        frmFahrschule.lblCheck.Font = New Font("Tahoma", FontSize, FontStyle.Bold)
+        frmFahrschule.lblCheck.Font = New Font("Tahoma", 9, FontStyle.Bold)
 
         Dim SqlCecn As SqlCeConnection = Nothing
         Dim RecSet As SqlCeDataReader
@@ -284,8 +280,6 @@ Module QuestionFunctions
         Dim stats_richtig As Integer
         Dim stats_falsch As Integer
         Dim stats_gesamt As Integer
-
-        SqlCecn = Nothing
 
         StatsDB = AppDir & "\Stats.sdf"
 
@@ -629,11 +623,8 @@ Module QuestionFunctions
         Dim myQuestionID As Integer
         Dim i As Integer
 
-        Dim sShufflePart As String
-
         ' create db connection
         QuestionDB = AppDir & "\Catalogs\" & Config.QuestionFileName
-        sShufflePart = ""
         SqlCecn = New SqlCeConnection("Data Source=" & QuestionDB)
 
         ' open db connection

@@ -8,7 +8,7 @@ Public Class frmAbout
     Dim CurrentAboutPosition As Integer = 1
 
     Private Sub tmrDirectX_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrDirectX.Tick
-        Dim NewLineInt, CursorInt, WaitInt, DeleteInt As Integer, StartIntArray(1) As Long
+        Dim NewLineInt, CursorInt, WaitInt, DeleteInt As Integer
 
         ' Each search starts at the current position, so only markers that are still ahead are
         ' found.
@@ -17,12 +17,10 @@ Public Class frmAbout
         DeleteInt = InStr(CurrentAboutPosition, AboutText, "$") 'Hole den NextCursor in der LetterText
         WaitInt = InStr(CurrentAboutPosition, AboutText, "~") 'Hole den NextCursor in der LetterText
 
-        StartIntArray(0) = 1
-        StartIntArray(1) = CurrentAboutPosition
         If (CursorInt = 0 Or CursorInt > NewLineInt) And (DeleteInt = 0 Or DeleteInt > NewLineInt) And (WaitInt = 0 Or WaitInt > CurrentAboutPosition + 1) Then
             ' Shows the first CurrentAboutPosition + 1 characters plus a "_" cursor. For example,
             ' position 5 shows 6 characters and then "_".
-            lblAbout.Text = Mid(AboutText, StartIntArray(0), CurrentAboutPosition + 1) & "_"
+            lblAbout.Text = Mid(AboutText, 1, CurrentAboutPosition + 1) & "_"
             'Set CurrentAboutPosition
             CurrentAboutPosition += 1
 
@@ -30,7 +28,7 @@ Public Class frmAbout
             ' Each marker is removed from AboutText once it is used, so later loops play the plain
             ' text without effects.
             AboutText = Replace(AboutText, "&", "", 1, 1)
-            lblAbout.Text = Mid(AboutText, StartIntArray(0), CursorInt - 1) & "_"
+            lblAbout.Text = Mid(AboutText, 1, CursorInt - 1) & "_"
             'Set CurrentAboutPosition
             CurrentAboutPosition = CursorInt - 1
 
@@ -38,7 +36,7 @@ Public Class frmAbout
         ElseIf DeleteInt < NewLineInt And DeleteInt <> 0 Then
             AboutText = Replace(AboutText, "$", "", 1, 1)
             ' No "_" is appended here, so the cursor disappears at this step.
-            lblAbout.Text = Mid(AboutText, StartIntArray(0), DeleteInt - 1) & ""
+            lblAbout.Text = Mid(AboutText, 1, DeleteInt - 1)
             'Set CurrentAboutPosition
             CurrentAboutPosition = DeleteInt - 1
 

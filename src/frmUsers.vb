@@ -64,7 +64,6 @@ Public Class frmUsers
             Exit Sub
         End If
 
-        conStats = Nothing
         conStats = New SqlCeConnection("Data Source=" & DatabaseFile & ";")
         conStats.Open()
         InsertCommand = "INSERT INTO Users (Username, UserClass, CurrentQuestionFile) VALUES (@Username, @UserClass, @QuestionFile)"
@@ -193,7 +192,6 @@ Public Class frmUsers
             Exit Sub
         End If
 
-        conStats = Nothing
         conStats = New SqlCeConnection("Data Source=" & DatabaseFile & ";")
         conStats.Open()
         ' Only the name changes, so Stats rows keyed by UserID stay with the learner.
