@@ -122,12 +122,12 @@ Public Class frmFahrschule
     End Sub
 
     Private Sub MenuLoadQuestion_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuLoadQuestion.Click
-        Dim ID3 As String = ""
-        ID3 = InputBox("1 - 1467", "QuestionToGUI by ID", 1)
+        Dim EnteredID As String = ""
+        EnteredID = InputBox("1 - 1467", "QuestionToGUI by ID", 1)
         ' Cancel in the input box returns an empty string, which skips loading, as does any text
         ' that is not a number.
-        If IsNumeric(ID3) Then
-            QuestionToGUI(CInt(ID3))
+        If IsNumeric(EnteredID) Then
+            QuestionToGUI(CInt(EnteredID))
         End If
     End Sub
 

@@ -135,9 +135,9 @@ Public Class frmUsers
         Dim NewUsername As String
         Dim OldUsername As String = lstUsers.SelectedItem
         Dim Command As String
-        Dim InsertCommand As String
+        Dim UpdateCommand As String
         Dim Cmd As SqlCeCommand
-        Dim InsertCmd As SqlCeCommand
+        Dim UpdateCmd As SqlCeCommand
         Dim DatabaseFile As String
         DatabaseFile = AppDir & "\Stats.sdf"
         ' Objekt zur Datenbankverbindung erstellen
@@ -195,11 +195,11 @@ Public Class frmUsers
         conStats = New SqlCeConnection("Data Source=" & DatabaseFile & ";")
         conStats.Open()
         ' Only the name changes, so Stats rows keyed by UserID stay with the learner.
-        InsertCommand = "UPDATE Users SET Username = @NewUsername WHERE Username = @OldUsername"
-        InsertCmd = New SqlCeCommand(InsertCommand, conStats)
-        InsertCmd.Parameters.AddWithValue("@NewUsername", NewUsername)
-        InsertCmd.Parameters.AddWithValue("@OldUsername", OldUsername)
-        InsertCmd.ExecuteNonQuery()
+        UpdateCommand = "UPDATE Users SET Username = @NewUsername WHERE Username = @OldUsername"
+        UpdateCmd = New SqlCeCommand(UpdateCommand, conStats)
+        UpdateCmd.Parameters.AddWithValue("@NewUsername", NewUsername)
+        UpdateCmd.Parameters.AddWithValue("@OldUsername", OldUsername)
+        UpdateCmd.ExecuteNonQuery()
         conStats.Close()
         ' Only a rename of the current learner changes who is current.
         If Config.CurrentUser = OldUsername Then Config.CurrentUser = NewUsername
